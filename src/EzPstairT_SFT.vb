@@ -1,0 +1,204 @@
+Public Class EzPstairT_SFT
+    Private Sub EzPstairT_SFT_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Me.Text = "EzPstair : 三折通梯 (錯階)"
+
+        '依據梯型設定樓梯級數下拉視窗
+
+        RadioButton4.Checked = True
+
+        '級數下拉選單內容
+        ComboBox1.Items.Clear()
+        ComboBox1.Items.Add("2")
+        ComboBox1.Items.Add("3")
+        ComboBox1.Items.Add("4")
+        ComboBox1.Items.Add("5")
+        ComboBox1.Items.Add("6")
+        ComboBox1.Items.Add("7")
+        ComboBox1.Items.Add("8")
+        ComboBox1.Items.Add("9")
+        ComboBox1.Items.Add("10")
+        ComboBox1.Items.Add("11")
+        ComboBox1.Items.Add("12")
+        ComboBox1.Items.Add("13")
+        ComboBox1.Items.Add("14")
+        ComboBox1.Items.Add("15")
+        ComboBox1.Items.Add("16")
+        ComboBox1.Items.Add("17")
+        ComboBox1.Items.Add("18")
+        ComboBox1.Items.Add("19")
+        ComboBox1.Items.Add("20")
+
+        ComboBox1.Text = EzPstair_Sub.iEzPstair_StepNo.ToString
+        ComboBox2.Items.Clear
+        ComboBox2.Items.Add("2")
+        ComboBox2.Items.Add("3")
+        ComboBox2.Items.Add("4")
+        ComboBox2.Items.Add("5")
+        ComboBox2.Items.Add("6")
+        ComboBox2.Items.Add("7")
+        ComboBox2.Items.Add("8")
+        ComboBox2.Items.Add("9")
+        ComboBox2.Items.Add("10")
+        ComboBox2.Items.Add("11")
+        ComboBox2.Items.Add("12")
+        ComboBox2.Items.Add("13")
+        ComboBox2.Items.Add("14")
+        ComboBox2.Items.Add("15")
+        ComboBox2.Items.Add("16")
+        ComboBox2.Items.Add("17")
+        ComboBox2.Items.Add("18")
+        ComboBox2.Items.Add("19")
+        ComboBox2.Items.Add("20")
+
+        ComboBox2.Text = EzPstair_Sub.iEzPstair_StepNo2.ToString
+
+        ' TextBox1 shows half of the width left over beside Strwid2. For example, (300 − 120) / 2
+        ' = 90, and ReadCurStatus rebuilds 90 * 2 + 120 = 300.
+        TextBox1.Text = (EzPstair_Sub.gEzPstair_Strwid - EzPstair_Sub.gEzPstair_Strwid2) / 2
+        TextBox2.Text = EzPstair_Sub.gEzPstair_StrDep
+        TextBox3.Text = EzPstair_Sub.gEzPstair_Strwid2
+        TextBox4.Text = EzPstair_Sub.gEzPstair_StrDep2
+        ' Setting the tread depths after the flight depths fires the TextChanged handlers, so
+        ' TextBox2 and TextBox3 end up as tread depth times (steps − 1), not the stored
+        ' gEzPstair_StrDep and gEzPstair_Strwid2.
+        TextBox5.Text = EzPstair_Sub.gEzPstair_StepDep
+        TextBox6.Text = EzPstair_Sub.gEzPstair_StepDep2
+        CheckBox2.Checked = EzPstair_Sub.bEzPstair_HrOnOff
+        CheckBox3.Checked = EzPstair_Sub.bEzPstair_SlideOnOff
+        CheckBox1.Checked = False
+        CheckBox4.Checked = EzPstair_Sub.bEzPstair_IsSFT
+    End Sub
+    Private Sub RadioButton2_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton2.CheckedChanged
+        ' Inputs are saved before closing so the dialog for the new stair type opens with them.
+        ' SwitchMode tells the caller to reopen rather than draw.
+        EzPstair_Sub.iEzPstair_Ptype = 2
+        EzPstair_Sub.iEzPstair_3P = 0
+        EzPstair_Sub.bEzPstair_SwitchMode = True
+        ReadCurStatus()
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub RadioButton1_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton1.CheckedChanged
+        EzPstair_Sub.iEzPstair_Ptype = 1
+        EzPstair_Sub.iEzPstair_3P = 0
+        EzPstair_Sub.bEzPstair_SwitchMode = True
+        ReadCurStatus()
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub RadioButton3_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton3.CheckedChanged
+        EzPstair_Sub.iEzPstair_Ptype = 5
+        EzPstair_Sub.iEzPstair_3P = 0
+        EzPstair_Sub.bEzPstair_SwitchMode = True
+        ReadCurStatus()
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' This stays empty so that checking this button in Load does not close the dialog the way the
+    ''' other type buttons do.
+    ''' </summary>
+    Private Sub RadioButton4_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton4.CheckedChanged
+
+    End Sub
+
+    Private Sub RadioButton5_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton5.CheckedChanged
+        EzPstair_Sub.iEzPstair_Ptype = 4
+        EzPstair_Sub.iEzPstair_3P = 0
+        EzPstair_Sub.bEzPstair_SwitchMode = True
+        ReadCurStatus()
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' This returns OK like every other exit, so the caller must tell confirm from cancel by
+    ''' bEzPstair_OK.
+    ''' </summary>
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
+        ' Flight depth is the tread depth times one less than the step count. For example, 28 *
+        ' (12 − 1) = 308.
+        TextBox2.Text = (Val(TextBox5.Text) * (Val(ComboBox1.Text) - 1)).ToString
+    End Sub
+
+    Private Sub TextBox5_TextChanged(sender As Object, e As EventArgs) Handles TextBox5.TextChanged
+        TextBox2.Text = (Val(TextBox5.Text) * (Val(ComboBox1.Text) - 1)).ToString
+    End Sub
+
+    Private Sub TextBox2_TextChanged(sender As Object, e As EventArgs) Handles TextBox2.TextChanged
+        ' This is the inverse of the rule above. Setting a text to the value it already has raises
+        ' no TextChanged, which stops the two handlers feeding each other.
+        TextBox5.Text = (Val(TextBox2.Text) / (Val(ComboBox1.Text) - 1)).ToString
+    End Sub
+
+    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged
+        TextBox3.Text = (Val(TextBox6.Text) * (Val(ComboBox2.Text) - 1)).ToString
+    End Sub
+
+    Private Sub TextBox6_TextChanged(sender As Object, e As EventArgs) Handles TextBox6.TextChanged
+        TextBox3.Text = (Val(TextBox6.Text) * (Val(ComboBox2.Text) - 1)).ToString
+    End Sub
+
+    Private Sub TextBox3_TextChanged(sender As Object, e As EventArgs) Handles TextBox3.TextChanged
+        ' TextBox3 is also read back as gEzPstair_Strwid2, so editing the second tread depth
+        ' changes that width.
+        TextBox6.Text = (Val(TextBox3.Text) / (Val(ComboBox2.Text) - 1)).ToString
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        ReadCurStatus()
+        EzPstair_Sub.iEzPstair_Ptype = 3
+        EzPstair_Sub.bEzPstair_SwitchMode = False
+        ' Only this handler sets bEzPstair_OK.
+        EzPstair_Sub.bEzPstair_OK = True
+        EzPstair_Sub.iEzPstair_3P = 0
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1.CheckedChanged
+        ' Load clears this box while it is already unchecked, so no event fires. A user toggle
+        ' reopens the dialog in three-point mode.
+        EzPstair_Sub.iEzPstair_Ptype = 3
+        EzPstair_Sub.iEzPstair_3P = 1
+        EzPstair_Sub.bEzPstair_SwitchMode = True
+        ReadCurStatus()
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+    Private Sub ReadCurStatus()
+        EzPstair_Sub.gEzPstair_Strwid = Val(TextBox1.Text) * 2 + Val(TextBox3.Text)
+        EzPstair_Sub.gEzPstair_StrDep = Val(TextBox2.Text)
+        EzPstair_Sub.gEzPstair_Strwid2 = Val(TextBox3.Text)
+        EzPstair_Sub.gEzPstair_StrDep2 = Val(TextBox4.Text)
+        EzPstair_Sub.iEzPstair_StepNo = Val(ComboBox1.Text)
+        EzPstair_Sub.iEzPstair_StepNo2 = Val(ComboBox2.Text)
+        EzPstair_Sub.bEzPstair_HrOnOff = CheckBox2.Checked
+        EzPstair_Sub.bEzPstair_SlideOnOff = CheckBox3.Checked
+        EzPstair_Sub.bEzPstair_IsSFT = CheckBox4.Checked
+
+        EzPstair_Sub.bEzPstair_IsSFT = CheckBox4.Checked
+    End Sub
+
+    Private Sub CheckBox4_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox4.CheckedChanged
+
+        ' Checking the box only changes the saved flag. Unchecking it reopens type 3 without split
+        ' levels.
+        If CheckBox4.Checked = False Then
+            EzPstair_Sub.iEzPstair_Ptype = 3
+            EzPstair_Sub.iEzPstair_3P = 0
+            EzPstair_Sub.bEzPstair_SwitchMode = True
+            ReadCurStatus()
+            Me.DialogResult = System.Windows.Forms.DialogResult.OK
+            Me.Close()
+        End If
+    End Sub
+End Class
