@@ -91,6 +91,7 @@ Module EzAuth
         End If
 
         bChk = EzAuth_ChkMacAdd()
+        If Not bChk Then MsgBox("Ezcad 尚未註冊,聯絡範例資訊公司 error code : " & sChkAuthErrCode)
 
         Return bChk
 

@@ -19,7 +19,7 @@ Module EzCal_Sub
     Private dEzCal_Tmp_Value(100) As Double
 
     Public Sub EzCal_Main()
-        AcadApp = GetObject(, "AutoCAD.Application")
+        AcadApp = Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication
         Thisdrawing = AcadApp.ActiveDocument
         sEzCal_SelectTextCont = "" : sEzCal_TextCont = ""
         Dim bEzCADRuning As Boolean

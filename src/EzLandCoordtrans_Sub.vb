@@ -21,9 +21,8 @@ Module EzLandCoordtrans_Sub
     'Main entry point where we can call other subs like a traditional
     'console application.
     Public Sub EzLandCoordtrans_Main()
-        ' GetObject with no path attaches to the AutoCAD instance already running, and raises an
-        ' error if there is none.
-        AcadApp = CType(GetObject(, "AutoCAD.Application"), Autodesk.AutoCAD.Interop.AcadApplication)
+        ' Takes the in-process handle of the AutoCAD instance that loaded the plug-in.
+        AcadApp = CType(Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication, Autodesk.AutoCAD.Interop.AcadApplication)
         Thisdrawing = AcadApp.ActiveDocument
 
         Dim ret As DialogResult

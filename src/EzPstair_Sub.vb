@@ -39,9 +39,8 @@ Module EzPstair_Sub
         Dim iDiaReturn As System.Windows.Forms.DialogResult
         Dim bLoop As Boolean
 
-        ' This attaches through COM to an AutoCAD instance that is already running. It raises an
-        ' error if none is running.
-        AcadApp = GetObject(, "AutoCAD.Application")
+        ' Takes the in-process handle of the AutoCAD instance that loaded the plug-in.
+        AcadApp = Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication
         Thisdrawing = AcadApp.ActiveDocument
 
         gEzPstair_Strwid = 210

@@ -10,9 +10,48 @@ Partial Public Class EzUserLib
 
 
     Const iImage_Top_1Row As Integer = 38
+    Const iImage_Top_2Row As Integer = 70
+    Const iImage_Hight As Integer = 72
 
 
 #End Region
+
+    ''' <summary>
+    ''' Paints every preview box in the normal picture colour.
+    ''' </summary>
+    Private Sub Layout_main()
+        Dim i As Integer
+        For i = 1 To 50
+            Me.Controls("PictureBox" & i).BackColor = LPictureColor
+        Next i
+    End Sub
+
+    Private Sub ClearImage()
+        Dim i As Integer
+        For i = 1 To 50
+            CType(Me.Controls("PictureBox" & i), System.Windows.Forms.PictureBox).Image = Nothing
+        Next i
+    End Sub
+
+    ''' <summary>
+    ''' Box n shows the preview of entry (page - 1) * 50 + n of the current category, by the same
+    ''' path rule as EzUserLibIncPic. A missing file leaves its box blank.
+    ''' </summary>
+    Private Sub DispImage()
+        Dim i As Integer
+        Dim sPath, sPicFile As String
+        If igEzUserLibCurCatNum < 10 Then
+            sPath = sgEzUserLibPath & "\usrlib0" & igEzUserLibCurCatNum & "\ezu0" & igEzUserLibCurCatNum & "-"
+        Else
+            sPath = sgEzUserLibPath & "\usrlib" & igEzUserLibCurCatNum & "\ezu" & igEzUserLibCurCatNum & "-"
+        End If
+        For i = 1 To 50
+            sPicFile = sPath & (igEzUserLibCurPage - 1) * 50 + i & ".wmf"
+            If bgEzFile_FileExist(sPicFile) Then
+                CType(Me.Controls("PictureBox" & i), System.Windows.Forms.PictureBox).Image = EzUserLib_LoadImage(sPicFile)
+            End If
+        Next i
+    End Sub
 
     ''' <summary>
     ''' Each thumbnail double-click stores its box number, 1 to 50 on the current page, then closes

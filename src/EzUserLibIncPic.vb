@@ -20,7 +20,7 @@ Public Class EzUserLibIncPic
         sPicFile = sPath & (igEzUserLibCurPage - 1) * 50 + igEzUserLibImage_Click_Now & ".wmf"
 
         If bgEzFile_FileExist(sPicFile) Then
-            PictureBox1.Image = System.Drawing.Image.FromFile(sPicFile)
+            PictureBox1.Image = EzUserLib_LoadImage(sPicFile)
         End If
     End Sub
 End Class

@@ -31,11 +31,11 @@ Module EzUserLib_Sub
 
 #End Region
     ''' <summary>
-    ''' Attaches to a running AutoCAD. Scale is reset only when not positive, so the last scale
+    ''' Takes the in-process AutoCAD handle. Scale is reset only when not positive, so the last scale
     ''' carries over between calls. Page, category and click are reset each time.
     ''' </summary>
     Public Sub EzUserLib_Main()
-        AcadApp = GetObject(, "AutoCAD.Application")
+        AcadApp = Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication
         Thisdrawing = AcadApp.ActiveDocument
         If igEzUserLibInsSca <= 0 Then igEzUserLibInsSca = 1
         igEzUserLibImage_Click_Pre = 0
@@ -246,6 +246,13 @@ Module EzUserLib_Sub
         Next
         vLineAry = Nothing
     End Sub
+    ''' <summary>
+    ''' Loads a preview picture. Mono's image loader takes no backslashes, so the path is passed
+    ''' through EzUtl_ChkFileBackSlash first.
+    ''' </summary>
+    Public Function EzUserLib_LoadImage(ByVal sPicFile As String) As System.Drawing.Image
+        Return System.Drawing.Image.FromFile(EzUtl_ChkFileBackSlash(sPicFile))
+    End Function
     ''' <summary>
     ''' Writes exactly 40 lines, one per category, empty names included.
     ''' </summary>

@@ -63,7 +63,7 @@ Module EzUtility
     ''' bObjSnapNon is set, object snaps are off during the pick and osmode is restored afterwards.
     ''' </summary>
     Public Function vgEz_GetPoint(ByVal bKList As Boolean, ByVal sKList As String, ByVal sPromp As String, ByVal bByCorner As Boolean, _
-                          ByVal Pt, ByVal bObjSnapNon As Boolean)
+                          ByVal Pt As Object, ByVal bObjSnapNon As Boolean)
         Dim PtT As Object, PT1 As Object
         Dim KeyDg As String, KeySelect As String, iObjSnap As Integer
 
