@@ -75,8 +75,9 @@ Namespace Autodesk.AutoCAD.Interop
 
         ''' <summary>Writes name.ext as a blank placeholder image (PNG content).</summary>
         Public Sub Export(fileName As String, extension As String, selection As AcadSelectionSet)
-            Using bmp As New System.Drawing.Bitmap(64, 64)
-                bmp.Save(fileName & "." & extension, System.Drawing.Imaging.ImageFormat.Png)
+            Using bmp As New System.Drawing.Bitmap(64, 64), g = System.Drawing.Graphics.FromImage(bmp), fs = File.Create(fileName & "." & extension)
+                g.Clear(System.Drawing.Color.White)
+                bmp.Save(fs, System.Drawing.Imaging.ImageFormat.Png)
             End Using
         End Sub
 
