@@ -1,8 +1,17 @@
 Public Class EzPstairL_SFT
+    ' What this dialog stands for. EzPstairL, EzPstairL_3P and EzPstairL_3P_SFT inherit it, and so
+    ' do the types that have no dialog of their own (EzPstair_SFT for type 1, EzPstair2_SFT for
+    ' type 2); they set these in their constructors: the title, the type, the 3P value it sets (1
+    ' opens with 3P定位 ticked) and whether it opens with 錯階 ticked.
+    Protected sTitle As String = "EzPstair : L型梯"
+    Protected iPtype As Integer = 5
+    Protected i3P As Integer = 0
+    Protected bSFT As Boolean = True
     Private Sub EzPstairL_SFT_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Me.Text = "EzPstair : L型梯"
+        Me.Text = sTitle
         '置入參數
-        RadioButton3.Checked = True
+        ' The button of the dialog's own type: types 1 to 5 are RadioButton1, 2, 4, 5 and 3.
+        CType(Choose(iPtype, RadioButton1, RadioButton2, RadioButton4, RadioButton5, RadioButton3), RadioButton).Checked = True
 
         ComboBox1.Items.Clear()
         ComboBox1.Items.Add("2")
@@ -61,15 +70,17 @@ Public Class EzPstairL_SFT
         TextBox6.Text = gEzPstair_StepDep2
         CheckBox2.Checked = bEzPstair_HrOnOff
         CheckBox3.Checked = bEzPstair_SlideOnOff
-        ' Any change to this box closes the dialog in 3-point mode, so Load only sets it to False.
-        CheckBox1.Checked = False
+        ' Load sets it to the dialog's own 3P state; any other change closes the dialog and reopens
+        ' it with the other 3P value.
+        CheckBox1.Checked = (i3P = 1)
         CheckBox4.Checked = bEzPstair_IsSFT
 
     End Sub
 
     Private Sub RadioButton2_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton2.CheckedChanged
+        If iPtype = 2 Then Exit Sub
         iEzPstair_Ptype = 2
-        iEzPstair_3P = 0
+        iEzPstair_3P = i3P
         bEzPstair_SwitchMode = True
         ' Stores the fields so the next stair type starts from them.
         Call ReadCurStatus()
@@ -78,8 +89,9 @@ Public Class EzPstairL_SFT
     End Sub
 
     Private Sub RadioButton1_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton1.CheckedChanged
+        If iPtype = 1 Then Exit Sub
         iEzPstair_Ptype = 1
-        iEzPstair_3P = 0
+        iEzPstair_3P = i3P
         bEzPstair_SwitchMode = True
         Call ReadCurStatus()
         DialogResult = 1 'OK
@@ -87,14 +99,22 @@ Public Class EzPstairL_SFT
     End Sub
 
     ''' <summary>
-    ''' Left empty so that checking this button in Load does not close the dialog.
+    ''' Like the buttons of types 1 and 2, whose dialogs derive from this one, it does nothing in
+    ''' the dialog of its own type, so that checking it in Load does not close the dialog.
     ''' </summary>
     Private Sub RadioButton3_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton3.CheckedChanged
+        If iPtype = 5 Then Exit Sub
+        iEzPstair_Ptype = 5
+        iEzPstair_3P = i3P
+        bEzPstair_SwitchMode = True
+        Call ReadCurStatus()
+        DialogResult = 1 'OK
+        Close()
     End Sub
 
     Private Sub RadioButton4_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton4.CheckedChanged
         iEzPstair_Ptype = 3
-        iEzPstair_3P = 0
+        iEzPstair_3P = i3P
         bEzPstair_SwitchMode = True
         Call ReadCurStatus()
         DialogResult = 1 'OK
@@ -103,7 +123,7 @@ Public Class EzPstairL_SFT
 
     Private Sub RadioButton5_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton5.CheckedChanged
         iEzPstair_Ptype = 4
-        iEzPstair_3P = 0
+        iEzPstair_3P = i3P
         bEzPstair_SwitchMode = True
         Call ReadCurStatus()
         DialogResult = 1 'OK
@@ -149,19 +169,20 @@ Public Class EzPstairL_SFT
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Call ReadCurStatus()
-        ' Ptype 5 with SwitchMode 0 and bEzPstair_OK set marks confirmation in this dialog; every
-        ' other closing handler sets SwitchMode instead.
-        iEzPstair_Ptype = 5
+        ' The dialog's own type with SwitchMode 0 and bEzPstair_OK set marks confirmation in this
+        ' dialog; every other closing handler sets SwitchMode instead.
+        iEzPstair_Ptype = iPtype
         bEzPstair_SwitchMode = 0
         bEzPstair_OK = True
-        iEzPstair_3P = 0
+        iEzPstair_3P = i3P
         DialogResult = 1 'OK
         Close()
     End Sub
 
     Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1.CheckedChanged
-        iEzPstair_Ptype = 5
-        iEzPstair_3P = 1
+        If CheckBox1.Checked = (i3P = 1) Then Exit Sub
+        iEzPstair_Ptype = iPtype
+        iEzPstair_3P = 1 - i3P
         bEzPstair_SwitchMode = True
         Call ReadCurStatus()
         DialogResult = 1 'OK
@@ -181,12 +202,13 @@ Public Class EzPstairL_SFT
     End Sub
 
     ''' <summary>
-    ''' Only unchecking closes the dialog; checking it leaves the dialog open.
+    ''' Only a change away from the dialog's own state closes the dialog; setting the own state
+    ''' (as Load does) leaves the dialog open.
     ''' </summary>
     Private Sub CheckBox4_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox4.CheckedChanged
-        If Not CheckBox4.Checked Then
-            iEzPstair_Ptype = 5
-            iEzPstair_3P = 0
+        If CheckBox4.Checked <> bSFT Then
+            iEzPstair_Ptype = iPtype
+            iEzPstair_3P = i3P
             bEzPstair_SwitchMode = 1
             Call ReadCurStatus()
             DialogResult = 1 'OK

@@ -1,7 +1,13 @@
 Public Class EzPstairS_SFT
+    ' What this dialog stands for. EzPstairS, EzPstairS_3P and EzPstairS_3P_SFT inherit it and set
+    ' these in their constructors: the title, the 3P value it sets (1 opens with 3P定位 ticked) and
+    ' whether it opens with 錯階 ticked.
+    Protected sTitle As String = "EzPstair : 四折梯 (錯階)"
+    Protected i3P As Integer = 0
+    Protected bSFT As Boolean = True
     Private Sub EzPstairS_SFT_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        Me.Text = "EzPstair : 四折梯 (錯階)"
+        Me.Text = sTitle
 
         ' Its handler is empty, so checking it here keeps the dialog open. The other type buttons
         ' close the dialog as soon as they change.
@@ -61,15 +67,17 @@ Public Class EzPstairS_SFT
         TextBox6.Text = gEzPstair_StepDep2
         CheckBox2.Checked = bEzPstair_HrOnOff
         CheckBox3.Checked = bEzPstair_SlideOnOff
-        ' Left unchecked here, because any change to CheckBox1 closes the dialog in 3P mode.
-        CheckBox1.Checked = 0
-        ' Checking raises no close. Only unchecking reopens the dialog without the stagger.
+        ' Set to the dialog's own 3P state, which switches nothing; a user toggle closes the
+        ' dialog and reopens it with the other 3P value.
+        CheckBox1.Checked = (i3P = 1)
+        ' Setting the dialog's own state raises no close. Only the other state reopens the dialog
+        ' with or without the stagger.
         CheckBox4.Checked = bEzPstair_IsSFT
     End Sub
 
     Private Sub RadioButton2_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton2.CheckedChanged
         iEzPstair_Ptype = 2
-        iEzPstair_3P = 0
+        iEzPstair_3P = i3P
         bEzPstair_SwitchMode = True
 
         Call ReadCurStatus()
@@ -79,7 +87,7 @@ Public Class EzPstairS_SFT
 
     Private Sub RadioButton1_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton1.CheckedChanged
         iEzPstair_Ptype = 1
-        iEzPstair_3P = 0
+        iEzPstair_3P = i3P
         bEzPstair_SwitchMode = True
         ReadCurStatus()
         Me.DialogResult = DialogResult.OK
@@ -90,7 +98,7 @@ Public Class EzPstairS_SFT
         ' Type codes do not follow button order: the L stair sends 5, and the three-flight sends
         ' 3.
         iEzPstair_Ptype = 5
-        iEzPstair_3P = 0
+        iEzPstair_3P = i3P
         bEzPstair_SwitchMode = True
         Call ReadCurStatus()
         Me.DialogResult = DialogResult.OK
@@ -99,7 +107,7 @@ Public Class EzPstairS_SFT
 
     Private Sub RadioButton4_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton4.CheckedChanged
         iEzPstair_Ptype = 3
-        iEzPstair_3P = 0
+        iEzPstair_3P = i3P
         bEzPstair_SwitchMode = True
         Call ReadCurStatus()
         Me.DialogResult = DialogResult.OK
@@ -155,13 +163,14 @@ Public Class EzPstairS_SFT
         iEzPstair_Ptype = 4
         bEzPstair_SwitchMode = False
         bEzPstair_OK = True
-        iEzPstair_3P = 0
+        iEzPstair_3P = i3P
         Me.DialogResult = DialogResult.OK
         Me.Close()
     End Sub
     Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1.CheckedChanged
+        If CheckBox1.Checked = (i3P = 1) Then Exit Sub
         iEzPstair_Ptype = 4
-        iEzPstair_3P = 1
+        iEzPstair_3P = 1 - i3P
         bEzPstair_SwitchMode = True
         Call ReadCurStatus()
         Me.DialogResult = DialogResult.OK
@@ -184,9 +193,9 @@ Public Class EzPstairS_SFT
     End Sub
 
     Private Sub CheckBox4_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox4.CheckedChanged
-        If CheckBox4.Checked = False Then
+        If CheckBox4.Checked <> bSFT Then
             iEzPstair_Ptype = 4
-            iEzPstair_3P = 0
+            iEzPstair_3P = i3P
             bEzPstair_SwitchMode = True
             Call ReadCurStatus()
             Me.DialogResult = DialogResult.OK

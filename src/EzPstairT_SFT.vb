@@ -1,6 +1,12 @@
 Public Class EzPstairT_SFT
+    ' What this dialog stands for. EzPstairT, EzPstairT_3P and EzPstairT_3P_SFT inherit it and set
+    ' these in their constructors: the title, the 3P value it sets (1 opens with 3P定位 ticked) and
+    ' whether it opens with 錯階 ticked.
+    Protected sTitle As String = "EzPstair : 三折通梯 (錯階)"
+    Protected i3P As Integer = 0
+    Protected bSFT As Boolean = True
     Private Sub EzPstairT_SFT_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Me.Text = "EzPstair : 三折通梯 (錯階)"
+        Me.Text = sTitle
 
         '依據梯型設定樓梯級數下拉視窗
 
@@ -65,14 +71,15 @@ Public Class EzPstairT_SFT
         TextBox6.Text = EzPstair_Sub.gEzPstair_StepDep2
         CheckBox2.Checked = EzPstair_Sub.bEzPstair_HrOnOff
         CheckBox3.Checked = EzPstair_Sub.bEzPstair_SlideOnOff
-        CheckBox1.Checked = False
+        CheckBox1.Checked = (i3P = 1)
         CheckBox4.Checked = EzPstair_Sub.bEzPstair_IsSFT
     End Sub
     Private Sub RadioButton2_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton2.CheckedChanged
         ' Inputs are saved before closing so the dialog for the new stair type opens with them.
-        ' SwitchMode tells the caller to reopen rather than draw.
+        ' SwitchMode tells the caller to reopen rather than draw. The new type keeps this dialog's
+        ' 3P value and, through ReadCurStatus, its 錯階 box.
         EzPstair_Sub.iEzPstair_Ptype = 2
-        EzPstair_Sub.iEzPstair_3P = 0
+        EzPstair_Sub.iEzPstair_3P = i3P
         EzPstair_Sub.bEzPstair_SwitchMode = True
         ReadCurStatus()
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
@@ -81,7 +88,7 @@ Public Class EzPstairT_SFT
 
     Private Sub RadioButton1_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton1.CheckedChanged
         EzPstair_Sub.iEzPstair_Ptype = 1
-        EzPstair_Sub.iEzPstair_3P = 0
+        EzPstair_Sub.iEzPstair_3P = i3P
         EzPstair_Sub.bEzPstair_SwitchMode = True
         ReadCurStatus()
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
@@ -90,7 +97,7 @@ Public Class EzPstairT_SFT
 
     Private Sub RadioButton3_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton3.CheckedChanged
         EzPstair_Sub.iEzPstair_Ptype = 5
-        EzPstair_Sub.iEzPstair_3P = 0
+        EzPstair_Sub.iEzPstair_3P = i3P
         EzPstair_Sub.bEzPstair_SwitchMode = True
         ReadCurStatus()
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
@@ -107,7 +114,7 @@ Public Class EzPstairT_SFT
 
     Private Sub RadioButton5_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton5.CheckedChanged
         EzPstair_Sub.iEzPstair_Ptype = 4
-        EzPstair_Sub.iEzPstair_3P = 0
+        EzPstair_Sub.iEzPstair_3P = i3P
         EzPstair_Sub.bEzPstair_SwitchMode = True
         ReadCurStatus()
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
@@ -159,16 +166,17 @@ Public Class EzPstairT_SFT
         EzPstair_Sub.bEzPstair_SwitchMode = False
         ' Only this handler sets bEzPstair_OK.
         EzPstair_Sub.bEzPstair_OK = True
-        EzPstair_Sub.iEzPstair_3P = 0
+        EzPstair_Sub.iEzPstair_3P = i3P
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
 
     Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1.CheckedChanged
-        ' Load clears this box while it is already unchecked, so no event fires. A user toggle
-        ' reopens the dialog in three-point mode.
+        ' Load sets this box to the dialog's own 3P state, which switches nothing. A user toggle
+        ' reopens type 3 with the other 3P value.
+        If CheckBox1.Checked = (i3P = 1) Then Exit Sub
         EzPstair_Sub.iEzPstair_Ptype = 3
-        EzPstair_Sub.iEzPstair_3P = 1
+        EzPstair_Sub.iEzPstair_3P = 1 - i3P
         EzPstair_Sub.bEzPstair_SwitchMode = True
         ReadCurStatus()
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
@@ -190,11 +198,11 @@ Public Class EzPstairT_SFT
 
     Private Sub CheckBox4_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox4.CheckedChanged
 
-        ' Checking the box only changes the saved flag. Unchecking it reopens type 3 without split
-        ' levels.
-        If CheckBox4.Checked = False Then
+        ' Setting the box to the dialog's own state (as Load does) only changes the saved flag. The
+        ' other state reopens type 3 with or without split levels.
+        If CheckBox4.Checked <> bSFT Then
             EzPstair_Sub.iEzPstair_Ptype = 3
-            EzPstair_Sub.iEzPstair_3P = 0
+            EzPstair_Sub.iEzPstair_3P = i3P
             EzPstair_Sub.bEzPstair_SwitchMode = True
             ReadCurStatus()
             Me.DialogResult = System.Windows.Forms.DialogResult.OK

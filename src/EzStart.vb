@@ -30,6 +30,11 @@ Public Class EzStart
         If Ez_AuthMain() Then EzLandCoordtrans_Main()
     End Sub
 
+    <CommandMethod("EZPSTAIR")>
+    Public Sub EzCmd_Pstair()
+        If Ez_AuthMain() Then EzPstair_Main()
+    End Sub
+
     <CommandMethod("EZUSERLIB")>
     Public Sub EzCmd_UserLib()
         If Ez_AuthMain() Then EzUserLib_Main()
