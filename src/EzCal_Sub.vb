@@ -356,11 +356,12 @@ Module EzCal_Sub
                 iOpeCnt = iOpeCnt + 1
                 sStrValue(iOpeCnt) = sCalValue
             End If
-            ' A lone plain value takes its sign from its own operator, for example "-5" gives -5.
-            ' A lone placeholder is looked up without any sign.
+            ' A lone value takes its sign from its own operator, for example "-5" gives -5 and
+            ' "-(2+3)" gives -5.
             If iOpeCnt = 1 Then
                 If Mid(sStrValue(1), 1, 1) = "V" Then
                     dResVal = CDec(dEzCal_Tmp_Value(Val(Mid(sStrValue(1), 2, Len(sStrValue(1)) - 1))))
+                    If sOperator(1) = "-" Then dResVal = -dResVal
                 Else
                     Select Case sOperator(1)
                         Case "+"

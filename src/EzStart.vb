@@ -25,6 +25,11 @@ Public Class EzStart
         DisplayIPv6NetworkInterfaces()
     End Sub
 
+    <CommandMethod("EZCAL")>
+    Public Sub EzCmd_Cal()
+        If Ez_AuthMain() Then EzCal_Main()
+    End Sub
+
     <CommandMethod("EZLANDCOORDTRANS")>
     Public Sub EzCmd_LandCoordtrans()
         If Ez_AuthMain() Then EzLandCoordtrans_Main()

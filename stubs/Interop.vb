@@ -45,6 +45,8 @@ Namespace Autodesk.AutoCAD.Interop
             {"USERS5", ""}, {"USERI2", 0}, {"TEXTSIZE", 2.5}, {"TILEMODE", 1}, {"CVPORT", 2}, {"OSMODE", 0}, {"LASTPOINT", New Double() {0, 0, 0}}}
         ''' <summary>Every command string sent, in order.</summary>
         Public ReadOnly Property Commands As New List(Of String)
+        ''' <summary>Handles count from 1 in each drawing, shared by its model and paper space.</summary>
+        Friend LastHandle As Integer
 
         Public Sub New(app As AcadApplication)
             Application = app
@@ -299,11 +301,10 @@ Namespace Autodesk.AutoCAD.Interop.Common
         Implements IEnumerable
         Public ReadOnly Items As New List(Of AcadEntity)
         Friend Doc As AcadDocument
-        Private Shared lastHandle As Integer
 
         Public Function Add(Of T As AcadEntity)(e As T) As T
-            lastHandle += 1
-            e.Handle = lastHandle : e.Space = Me
+            Doc.LastHandle += 1
+            e.Handle = Doc.LastHandle : e.Space = Me
             Items.Add(e)
             Return e
         End Function
