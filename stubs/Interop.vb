@@ -97,6 +97,15 @@ Namespace Autodesk.AutoCAD.Interop
             File.WriteAllLines(fileName, lines)
         End Sub
 
+        ''' <summary>Makes the other drawing's model space a block definition of this one; the other's
+        ''' block definitions come along.</summary>
+        Friend Sub DefineBlock(name As String, source As AcadDocument)
+            For Each b In source.Blocks
+                Blocks(b.Key) = b.Value
+            Next
+            Blocks(name) = source.ModelSpace.Items.ToList
+        End Sub
+
         ''' <summary>Reads a drawing file into model space; its block definitions join the drawing's.</summary>
         Public Sub Open(fileName As String)
             Dim target As List(Of AcadEntity) = Nothing
@@ -324,10 +333,7 @@ Namespace Autodesk.AutoCAD.Interop.Common
             If Not Doc.Blocks.ContainsKey(name) Then
                 Dim other As New AcadDocument(Doc.Application)
                 other.Open(fileName)
-                For Each b In other.Blocks
-                    Doc.Blocks(b.Key) = b.Value
-                Next
-                Doc.Blocks(name) = other.ModelSpace.Items
+                Doc.DefineBlock(name, other)
             End If
             Return Add(New AcadBlockReference With {.ObjectName = "AcDbBlockReference", .Name = name, .StartPoint = CType(point, Double()).ToArray, .ScaleFactor = xScale, .Rotation = rotation})
         End Function

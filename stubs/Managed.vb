@@ -159,10 +159,7 @@ Namespace Autodesk.AutoCAD.DatabaseServices
 
         ''' <summary>Makes the other drawing's model space a block definition of this one.</summary>
         Public Function Insert(blockName As String, source As Database, preserveSource As Boolean) As ObjectId
-            For Each b In source.Doc.Blocks
-                Doc.Blocks(b.Key) = b.Value
-            Next
-            Doc.Blocks(blockName) = source.Doc.ModelSpace.Items.ToList
+            Doc.DefineBlock(blockName, source.Doc)
             Return New ObjectId With {.Target = New BlockTableRecord With {.Name = blockName, .Db = Me}}
         End Function
 
