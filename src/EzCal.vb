@@ -36,12 +36,12 @@ Public Class EzCal
 
     ''' <summary>
     ''' Button2 to Button7 give the action codes 1 to 6 (選取數字, 寫入圖面, 更新文字, 矩形面積,
-    ''' 三角形面積, 梯形面積). The expression and the code are stored for EzCal_Main, which acts on
-    ''' an OK result.
+    ''' 三角形面積, 梯形面積). The expression, its lines joined by CR LF as EzCal_UpDateText splits
+    ''' them, and the code are stored for EzCal_Main, which acts on an OK result.
     ''' </summary>
     Private Sub EzCal_Action(sender As Object, e As EventArgs) Handles Button2.Click, Button3.Click, Button4.Click, _
                                                                     Button5.Click, Button6.Click, Button7.Click
-        sEzCal_TextCont = TextBox1.Text
+        sEzCal_TextCont = Join(TextBox1.Lines, vbCrLf)
         iEzCal_RtNum = Array.IndexOf({Button2, Button3, Button4, Button5, Button6, Button7}, sender) + 1
         Me.DialogResult = DialogResult.OK
         Me.Close()

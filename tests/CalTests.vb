@@ -34,6 +34,27 @@ Public Class CalTests
         Assert.Equal({"(ezcal_dllnewtext) "}, doc.Commands)
     End Sub
 
+    <Fact>
+    Public Sub UpdateText_WritesEachTypedLineToItsPickedText()
+        Dim doc = NewDrawing("1 2")
+        Dim t1 = doc.ModelSpace.AddText("12", New Double() {0, 0, 0}, 2.5)
+        Dim t2 = doc.ModelSpace.AddText("30", New Double() {0, 5, 0}, 2.5)
+        Answer("EzCal",
+               Sub(f)
+                   Options(f, 3)
+                   Click(f, "Button2")
+               End Sub,
+               Sub(f)
+                   ' Lines end in LF alone, as a typed Enter gives under Mono.
+                   Ctl(Of TextBox)(f, "TextBox1").Text = "15" & vbLf & "35"
+                   Click(f, "Button4")
+               End Sub,
+               Sub(f) f.Close())
+        EzCal_Main()
+
+        Assert.Equal({"15", "35"}, {t1.TextString, t2.TextString})
+    End Sub
+
     <Theory>
     <InlineData("12" & vbCrLf & "+30" & vbCrLf, "42.00")>
     <InlineData("+2-3*4", "-10.00")>

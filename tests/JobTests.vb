@@ -8,8 +8,9 @@ Public Class JobTests
         doc.SetVariable("useri2", 3)
         Answer("EzLandCoordtrans",
                Sub(f)
-                   Ctl(Of TextBox)(f, "TextBox1").Text = "1 1 0 0" & vbCrLf & "1 2 10 0" & vbCrLf & "1 3 10 10" & vbCrLf &
-                       "2 1 20 0" & vbCrLf & "2 2 30 0" & vbCrLf & "2 x 5 5" & vbCrLf & "2 3 30 10"
+                   ' Rows end in LF alone, as a typed Enter gives under Mono.
+                   Ctl(Of TextBox)(f, "TextBox1").Text = "1 1 0 0" & vbLf & "1 2 10 0" & vbLf & "1 3 10 10" & vbLf &
+                       "2 1 20 0" & vbLf & "2 2 30 0" & vbLf & "2 x 5 5" & vbLf & "2 3 30 10"
                    Click(f, "Button1")
                End Sub,
                Sub(f) f.Close())
