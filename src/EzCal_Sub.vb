@@ -760,7 +760,7 @@ Module EzCal_Sub
                 If ent1.ObjectName = "AcDbRotatedDimension" Or ent1.ObjectName = "AcDbAlignedDimension" Then
                     iTmp = iTmp + 1
                     If ent1.TextOverride <> "" And Val(ent1.TextOverride) <> 0 Then
-                        sTmpVal1 = Thisdrawing.Utility.RealToString(ent1.TextOverride * sFirstVal, _
+                        sTmpVal1 = Thisdrawing.Utility.RealToString(Val(ent1.TextOverride) * sFirstVal, _
                                                                             AcUnits.acDecimal, iGDimDec)
                     Else
                         sTmpVal1 = Thisdrawing.Utility.RealToString(ent1.Measurement * sFirstVal, _
@@ -843,10 +843,11 @@ Module EzCal_Sub
                     If ss1.ObjectName = "AcDbText" Or ss1.ObjectName = "AcDbMText" Then
                         ss1.TextString = sTemp1
                     Else
+                        ' Measurement is read-only, so a dimension without an override gets one.
                         If ss1.TextOverride <> "" Then
                             ss1.TextOverride = sTemp1
                         Else
-                            ss1.Measurement = Val(sTemp1)
+                            ss1.TextOverride = sTemp1
                         End If
                     End If
                 End If
@@ -937,7 +938,7 @@ Module EzCal_Sub
                 Else
                     bChecker = False
                     If ss1.TextOverride <> "" Then
-                        sTemp1 = Thisdrawing.Utility.RealToString(CDbl(ss1.TextOverride), AcUnits.acDecimal, iGDimDec)
+                        sTemp1 = Thisdrawing.Utility.RealToString(Val(ss1.TextOverride), AcUnits.acDecimal, iGDimDec)
                     Else
                         sTemp1 = ss1.Measurement
                     End If

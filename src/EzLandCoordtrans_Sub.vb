@@ -122,10 +122,10 @@ Module EzLandCoordtrans_Sub
         Dim InsP(0 To 2) As Double
         Dim aObj2 As Autodesk.AutoCAD.Interop.Common.AcadText
         Dim ckText As String
-        Dim ckTxtS As Integer
+        Dim ckTxtS As Double
         Dim Unit_Str As Integer
-        ' USERI2 picks the scale: 1 gives x100, 2 gives x1000 and 3 gives x1. E.g. with 2, an
-        ' easting of 12.5 is drawn at 12500.
+        ' USERI2 picks the scale: 1 gives x100, 2 gives x1000 and 3 gives x1; any other value,
+        ' such as the default 0, is read as 1. E.g. with 2, an easting of 12.5 is drawn at 12500.
         Select Case acapp.GetSystemVariable("useri2")
             Case 1
                 Unit_Str = 100
@@ -133,9 +133,10 @@ Module EzLandCoordtrans_Sub
                 Unit_Str = 1000
             Case 3
                 Unit_Str = 1
+            Case Else
+                Unit_Str = 100
         End Select
-        ' CInt rounds the text height to a whole number, so a TEXTSIZE of 0.4 gives 0.
-        ckTxtS = CInt(acapp.GetSystemVariable("textsize"))
+        ckTxtS = CDbl(acapp.GetSystemVariable("textsize"))
 
         LenP = Len(sS1)
         ckEq = False

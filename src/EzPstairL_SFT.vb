@@ -59,15 +59,15 @@ Public Class EzPstairL_SFT
         ComboBox2.Items.Add("20")
         ComboBox2.Text = iEzPstair_StepNo2.ToString
 
+        ' TextBox5 and TextBox6 are set before TextBox3 and TextBox2, so when the loaded values
+        ' disagree, the stored lengths win and the TextChanged handlers recompute the step depths
+        ' from them.
+        TextBox5.Text = gEzPstair_StepDep
+        TextBox6.Text = gEzPstair_StepDep2
         TextBox1.Text = gEzPstair_Strwid
         TextBox2.Text = gEzPstair_StrDep
         TextBox3.Text = gEzPstair_Strwid2
         TextBox4.Text = gEzPstair_StrDep2
-        ' TextBox5 and TextBox6 are set after TextBox3 and TextBox2, so their TextChanged handlers
-        ' recompute those lengths from step depth times the step count minus one; when the loaded
-        ' values disagree, the step depth wins.
-        TextBox5.Text = gEzPstair_StepDep
-        TextBox6.Text = gEzPstair_StepDep2
         CheckBox2.Checked = bEzPstair_HrOnOff
         CheckBox3.Checked = bEzPstair_SlideOnOff
         ' Load sets it to the dialog's own 3P state; any other change closes the dialog and reopens
@@ -194,6 +194,7 @@ Public Class EzPstairL_SFT
         gEzPstair_StrDep = Val(TextBox2.Text)
         gEzPstair_Strwid2 = Val(TextBox3.Text)
         gEzPstair_StrDep2 = Val(TextBox4.Text)
+        gEzPstair_StepDep = Val(TextBox5.Text)
         iEzPstair_StepNo = Val(ComboBox1.Text)
         iEzPstair_StepNo2 = Val(ComboBox2.Text)
         bEzPstair_HrOnOff = CheckBox2.Checked

@@ -58,13 +58,13 @@ Public Class EzPstairS_SFT
         ' This box shows the side offset, and ReadCurStatus rebuilds the width from it. For
         ' example, widths 300 and 120 give (300 - 120) / 2 = 90, and 90 * 2 + 120 = 300.
         TextBox1.Text = (gEzPstair_Strwid - gEzPstair_Strwid2) / 2
+        ' These are filled before TextBox2 and TextBox3, so the stored lengths win and the step
+        ' heights are recomputed from them.
+        TextBox5.Text = gEzPstair_StepDep
+        TextBox6.Text = gEzPstair_StepDep2
         TextBox2.Text = gEzPstair_StrDep
         TextBox3.Text = gEzPstair_Strwid2
         TextBox4.Text = gEzPstair_StrDep2
-        ' This is filled after TextBox2, so the stored step height wins and TextBox2 is recomputed
-        ' from it.
-        TextBox5.Text = gEzPstair_StepDep
-        TextBox6.Text = gEzPstair_StepDep2
         CheckBox2.Checked = bEzPstair_HrOnOff
         CheckBox3.Checked = bEzPstair_SlideOnOff
         ' Set to the dialog's own 3P state, which switches nothing; a user toggle closes the
@@ -183,6 +183,7 @@ Public Class EzPstairS_SFT
         gEzPstair_StrDep = Val(TextBox2.Text)
         gEzPstair_Strwid2 = Val(TextBox3.Text)
         gEzPstair_StrDep2 = Val(TextBox4.Text)
+        gEzPstair_StepDep = Val(TextBox5.Text)
         iEzPstair_StepNo = Val(ComboBox1.Text)
         iEzPstair_StepNo2 = Val(ComboBox2.Text)
 

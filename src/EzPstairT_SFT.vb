@@ -61,14 +61,13 @@ Public Class EzPstairT_SFT
         ' TextBox1 shows half of the width left over beside Strwid2. For example, (300 − 120) / 2
         ' = 90, and ReadCurStatus rebuilds 90 * 2 + 120 = 300.
         TextBox1.Text = (EzPstair_Sub.gEzPstair_Strwid - EzPstair_Sub.gEzPstair_Strwid2) / 2
+        ' The tread depths are set before the flight depths, so the stored gEzPstair_StrDep and
+        ' gEzPstair_Strwid2 win and the TextChanged handlers recompute the tread depths from them.
+        TextBox5.Text = EzPstair_Sub.gEzPstair_StepDep
+        TextBox6.Text = EzPstair_Sub.gEzPstair_StepDep2
         TextBox2.Text = EzPstair_Sub.gEzPstair_StrDep
         TextBox3.Text = EzPstair_Sub.gEzPstair_Strwid2
         TextBox4.Text = EzPstair_Sub.gEzPstair_StrDep2
-        ' Setting the tread depths after the flight depths fires the TextChanged handlers, so
-        ' TextBox2 and TextBox3 end up as tread depth times (steps − 1), not the stored
-        ' gEzPstair_StrDep and gEzPstair_Strwid2.
-        TextBox5.Text = EzPstair_Sub.gEzPstair_StepDep
-        TextBox6.Text = EzPstair_Sub.gEzPstair_StepDep2
         CheckBox2.Checked = EzPstair_Sub.bEzPstair_HrOnOff
         CheckBox3.Checked = EzPstair_Sub.bEzPstair_SlideOnOff
         CheckBox1.Checked = (i3P = 1)
@@ -187,6 +186,7 @@ Public Class EzPstairT_SFT
         EzPstair_Sub.gEzPstair_StrDep = Val(TextBox2.Text)
         EzPstair_Sub.gEzPstair_Strwid2 = Val(TextBox3.Text)
         EzPstair_Sub.gEzPstair_StrDep2 = Val(TextBox4.Text)
+        EzPstair_Sub.gEzPstair_StepDep = Val(TextBox5.Text)
         EzPstair_Sub.iEzPstair_StepNo = Val(ComboBox1.Text)
         EzPstair_Sub.iEzPstair_StepNo2 = Val(ComboBox2.Text)
         EzPstair_Sub.bEzPstair_HrOnOff = CheckBox2.Checked

@@ -192,10 +192,10 @@ Module EzPstair_Sub
             ' Only the value 1 selects the 3P dialogs. Any other value, including the 0 from a
             ' missing field, selects the plain ones.
             If iEzPstair_3P = 1 Then
-                ' Only types 1 to 5 have a dialog. Any other type shows nothing and leaves the
-                ' loop with bEzPstair_OK False.
+                ' Only types 1 to 5 have a dialog; type 0, which a cancel writes, opens the type 1
+                ' dialog. Any other type shows nothing and leaves the loop with bEzPstair_OK False.
                 Select Case iEzPstair_Ptype
-                    Case 1
+                    Case 0, 1
                         If bEzPstair_IsSFT Then
                             Dim frmEzPstair As New EzPstair_3P_SFT
                             iDiaReturn = frmEzPstair.ShowDialog()
@@ -248,7 +248,7 @@ Module EzPstair_Sub
                 End Select
             Else
                 Select Case iEzPstair_Ptype
-                    Case 1
+                    Case 0, 1
                         If bEzPstair_IsSFT Then
                             Dim frmEzPstair As New EzPstair_SFT
                             iDiaReturn = frmEzPstair.ShowDialog()

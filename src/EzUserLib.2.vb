@@ -97,7 +97,7 @@ Partial Public Class EzUserLib
         Button35.Text = sgEzUserLibCatName(35)
         Button36.Text = sgEzUserLibCatName(36)
         Button37.Text = sgEzUserLibCatName(37)
-        Button38.Text = sgEzUserLibCatName(iImage_Top_1Row)
+        Button38.Text = sgEzUserLibCatName(38)
         Button39.Text = sgEzUserLibCatName(39)
         Button40.Text = sgEzUserLibCatName(40)
     End Sub

@@ -451,8 +451,8 @@ Partial Public Class EzUserLib
     End Sub
 
     Private Sub Button38_Click(sender As Object, e As EventArgs) Handles Button38.Click
-        If igEzUserLibCurCatNum = iImage_Top_1Row Then Return
-        igEzUserLibCurCatNum = iImage_Top_1Row
+        If igEzUserLibCurCatNum = 38 Then Return
+        igEzUserLibCurCatNum = 38
         SwitchCat()
     End Sub
 
@@ -660,7 +660,7 @@ Partial Public Class EzUserLib
     End Sub
 
     Private Sub PictureBox38_Click(sender As Object, e As EventArgs) Handles PictureBox38.Click
-        igEzUserLibImage_Click_Now = iImage_Top_1Row
+        igEzUserLibImage_Click_Now = 38
         Image_ClickChange()
     End Sub
 

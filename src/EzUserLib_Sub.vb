@@ -225,8 +225,8 @@ Module EzUserLib_Sub
         ssComponents = Nothing
     End Sub
     ''' <summary>
-    ''' Blank lines and lines starting with # are skipped. The nth remaining line names category n,
-    ''' lines past 40 are dropped, and categories without a line get an empty name.
+    ''' Lines starting with # are skipped. The nth remaining line names category n, a blank one
+    ''' included, lines past 40 are dropped, and categories without a line get an empty name.
     ''' </summary>
     Public Sub EzUserLib_ReadCatName()
         Dim vLineAry As List(Of String)
@@ -240,7 +240,7 @@ Module EzUserLib_Sub
 
         i = 0
         For Each sLineData In vLineAry
-            If Len(sLineData) = 0 Or Mid(sLineData, 1, 1) = "#" Then Continue For
+            If Mid(sLineData, 1, 1) = "#" Then Continue For
             i = i + 1
             If i < 41 Then sgEzUserLibCatName(i) = sLineData
         Next

@@ -88,7 +88,7 @@ Module EzUtility
             If bByCorner Then
                 PtT = Thisdrawing.Utility.TranslateCoordinates(Pt, Autodesk.AutoCAD.Interop.Common.AcCoordinateSystem.acWorld, Autodesk.AutoCAD.Interop.Common.AcCoordinateSystem.acUCS, 0)
                 On Error Resume Next
-                PT1 = Thisdrawing.Utility.GetCorner(Pt, sPromp)
+                PT1 = Thisdrawing.Utility.GetCorner(PtT, sPromp)
             Else
                 PtT = Thisdrawing.Utility.TranslateCoordinates(Pt, Autodesk.AutoCAD.Interop.Common.AcCoordinateSystem.acWorld, Autodesk.AutoCAD.Interop.Common.AcCoordinateSystem.acUCS, 0)
                 On Error Resume Next

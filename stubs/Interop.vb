@@ -250,8 +250,12 @@ Namespace Autodesk.AutoCAD.Interop.Common
         Public Property Height As Double
         Public Property TextString As String = ""
         Public Property TextOverride As String = ""
-        ''' <summary>A dimension's measured length, from its two points.</summary>
-        Public Property Measurement As Double
+        ''' <summary>A dimension's measured length, from its two points; read-only, as in the host.</summary>
+        Public ReadOnly Property Measurement As Double
+            Get
+                Return Math.Sqrt(Enumerable.Range(0, 3).Sum(Function(i) (EndPoint(i) - StartPoint(i)) ^ 2))
+            End Get
+        End Property
         Public Property Name As String = ""
         Public Property ScaleFactor As Double = 1
         Public Property Rotation As Double
@@ -289,7 +293,6 @@ Namespace Autodesk.AutoCAD.Interop.Common
             e.StartPoint = pt(f(4)) : e.EndPoint = pt(f(5)) : e.Height = Double.Parse(f(6), CultureInfo.InvariantCulture)
             e.TextString = f(7) : e.TextOverride = f(8) : e.Name = f(9)
             e.ScaleFactor = Double.Parse(f(10), CultureInfo.InvariantCulture) : e.Rotation = Double.Parse(f(11), CultureInfo.InvariantCulture)
-            If e.ObjectName.EndsWith("Dimension") Then e.Measurement = Math.Sqrt(Enumerable.Range(0, 3).Sum(Function(i) (e.EndPoint(i) - e.StartPoint(i)) ^ 2))
             Return e
         End Function
     End Class

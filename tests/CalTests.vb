@@ -34,25 +34,34 @@ Public Class CalTests
         Assert.Equal({"(ezcal_dllnewtext) "}, doc.Commands)
     End Sub
 
+    ''' <summary>
+    ''' A dimension's override is read as its leading number, and a dimension without one gets the
+    ''' typed line as its override, as its measurement can't be written.
+    ''' </summary>
     <Fact>
     Public Sub UpdateText_WritesEachTypedLineToItsPickedText()
-        Dim doc = NewDrawing("1 2")
+        Dim doc = NewDrawing("1 2 3 4")
         Dim t1 = doc.ModelSpace.AddText("12", New Double() {0, 0, 0}, 2.5)
         Dim t2 = doc.ModelSpace.AddText("30", New Double() {0, 5, 0}, 2.5)
+        Dim d3 = doc.ModelSpace.Add(New AcadEntity With {.ObjectName = "AcDbRotatedDimension", .EndPoint = {40, 0, 0}, .TextOverride = "5 m"})
+        Dim d4 = doc.ModelSpace.Add(New AcadEntity With {.ObjectName = "AcDbRotatedDimension", .EndPoint = {40, 0, 0}})
+        Dim picked = ""
         Answer("EzCal",
                Sub(f)
                    Options(f, 3)
                    Click(f, "Button2")
                End Sub,
                Sub(f)
+                   picked = Ctl(Of TextBox)(f, "TextBox1").Text
                    ' Lines end in LF alone, as a typed Enter gives under Mono.
-                   Ctl(Of TextBox)(f, "TextBox1").Text = "15" & vbLf & "35"
+                   Ctl(Of TextBox)(f, "TextBox1").Text = "15" & vbLf & "35" & vbLf & "6" & vbLf & "45"
                    Click(f, "Button4")
                End Sub,
                Sub(f) f.Close())
         EzCal_Main()
 
-        Assert.Equal({"15", "35"}, {t1.TextString, t2.TextString})
+        Assert.Equal(Join({"12", "30", "5.0", "40", ""}, vbCrLf), picked)
+        Assert.Equal({"15", "35", "6", "45"}, {t1.TextString, t2.TextString, d3.TextOverride, d4.TextOverride})
     End Sub
 
     <Theory>
@@ -96,8 +105,8 @@ Public Class CalTests
     <Fact>
     Public Sub RectangleArea_AddsBaseTimesHeightToExpression()
         Dim doc = NewDrawing("1", "2")
-        doc.ModelSpace.Add(New AcadEntity With {.ObjectName = "AcDbRotatedDimension", .Measurement = 2500})
-        doc.ModelSpace.Add(New AcadEntity With {.ObjectName = "AcDbAlignedDimension", .Measurement = 400, .TextOverride = "300"})
+        doc.ModelSpace.Add(New AcadEntity With {.ObjectName = "AcDbRotatedDimension", .EndPoint = {2500, 0, 0}})
+        doc.ModelSpace.Add(New AcadEntity With {.ObjectName = "AcDbAlignedDimension", .EndPoint = {400, 0, 0}, .TextOverride = "300 cm"})
         Dim expr = "", result = ""
         Answer("EzCal",
                Sub(f)

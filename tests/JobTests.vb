@@ -4,8 +4,8 @@
 Public Class JobTests
     <Fact>
     Public Sub LandCoordinates_DrawsLabelledPointsAndClosedOutlines()
+        ' USERI2 and TEXTSIZE keep the host's defaults, 0 (drawn as 1, x100) and 2.5.
         Dim doc = NewDrawing()
-        doc.SetVariable("useri2", 3)
         Answer("EzLandCoordtrans",
                Sub(f)
                    ' Rows end in LF alone, as a typed Enter gives under Mono.
@@ -18,11 +18,11 @@ Public Class JobTests
 
         Dim lines = doc.ModelSpace.Items.Where(Function(e) e.ObjectName = "AcDbLine").
             Select(Function(e) e.StartPoint(0) & "," & e.StartPoint(1) & ">" & e.EndPoint(0) & "," & e.EndPoint(1)).ToList
-        Assert.Equal({"0,0>10,0", "10,0>10,10", "10,10>0,0", "20,0>30,0", "30,0>30,10", "30,10>20,0"}, lines.OrderBy(Function(s) s))
+        Assert.Equal({"0,0>1000,0", "1000,0>1000,1000", "1000,1000>0,0", "2000,0>3000,0", "3000,0>3000,1000", "3000,1000>2000,0"}, lines.OrderBy(Function(s) s))
         Dim texts = doc.ModelSpace.Items.Where(Function(e) e.ObjectName = "AcDbText").ToList
-        Dim parcel1 = texts.Single(Function(e) e.TextString = "1" AndAlso Math.Abs(e.StartPoint(0) - 20 / 3) < 0.001)
-        Assert.Equal(10 / 3, parcel1.StartPoint(1), 3)
-        Assert.Contains(texts, Function(e) e.TextString = "(30,10)" AndAlso e.StartPoint(1) = 10 - 2 * 1.5 * 2)
+        Dim parcel1 = texts.Single(Function(e) e.TextString = "1" AndAlso Math.Abs(e.StartPoint(0) - 2000 / 3) < 0.001)
+        Assert.Equal(1000 / 3, parcel1.StartPoint(1), 3)
+        Assert.Contains(texts, Function(e) e.TextString = "(30,10)" AndAlso e.StartPoint(1) = 1000 - 2 * 1.5 * 2.5)
         Assert.DoesNotContain(texts, Function(e) e.TextString.Contains("5,5"))
     End Sub
 

@@ -66,17 +66,41 @@ Public Class StairTests
     End Sub
 
     ''' <summary>
-    ''' 取消 writes the fields back with type 0, and a type without a dialog shows none.
+    ''' 取消 writes the fields back with type 0, which the next run opens as the straight stair.
     ''' </summary>
     <Fact>
-    Public Sub Cancel_WritesTypeZero()
+    Public Sub Cancel_WritesTypeZeroAndTheNextRunOpensTheStraightStair()
         Dim run = RunStair(" 300, 308, 120, 60, 28, 5, 5, 8, 10, 12, 6, 4, 1,1,1,1", Sub(f) Click(f, "Button2"))
         Assert.Equal({"EzPstairS_3P_SFT"}, run.Dialogs)
         Assert.Equal(" 300, 308, 120, 60, 28, 5, 5, 8, 10, 12, 6,0, 1,1,1,1", run.Users5)
 
-        run = RunStair(run.Users5)
-        Assert.Empty(run.Dialogs)
-        Assert.Equal(" 300, 308, 120, 60, 28, 5, 5, 8, 10, 12, 6,0, 1,1,1,1", run.Users5)
+        run = RunStair(run.Users5, Sub(f) Click(f, "Button1"))
+        Assert.Equal({"EzPstair_3P_SFT"}, run.Dialogs)
+        Assert.EndsWith(", 6, 1, 1,1,1,1", run.Users5)
+    End Sub
+
+    ''' <summary>
+    ''' Confirmed lengths open unchanged: as stored, not rebuilt from the step depths.
+    ''' </summary>
+    <Fact>
+    Public Sub ConfirmedLengths_OpenUnchangedNextRun()
+        ' 100 over 4 - 1 steps is no whole step depth.
+        Dim run = RunStair(" 300, 308, 100, 60, 28, 5, 5, 8, 10, 12, 4, 3, 0,1,0,0", Sub(f) Click(f, "Button1"))
+        Assert.Equal(" 300, 308, 100, 60, 28, 5, 5, 8, 10, 12, 4, 3, 0,1,0,0", run.Users5)
+
+        run = RunStair(" 210, 210, 60, 60, 30, 5, 5, 8, 10, 8, 8, 5, 0,0,0,0",
+                       Sub(f)
+                           Ctl(Of TextBox)(f, "TextBox3").Text = "280"
+                           Ctl(Of TextBox)(f, "TextBox2").Text = "300"
+                           Click(f, "Button1")
+                       End Sub)
+        Assert.Equal(" 210, 300, 280, 60, 40, 5, 5, 8, 10, 8, 8, 5, 0,0,0,0", run.Users5)
+        Dim lengths As String() = Nothing
+        RunStair(run.Users5, Sub(f)
+                                 lengths = {Ctl(Of TextBox)(f, "TextBox3").Text, Ctl(Of TextBox)(f, "TextBox2").Text}
+                                 Click(f, "Button2")
+                             End Sub)
+        Assert.Equal({"280", "300"}, lengths)
     End Sub
 
     ''' <summary>

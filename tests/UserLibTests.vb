@@ -82,26 +82,28 @@ Public Class UserLibTests
         Assert.Equal({110.0, 120, 0}, t.StartPoint)
     End Sub
 
+    ''' <summary>An empty name keeps its line, so the names after it keep their categories.</summary>
     <Fact>
     Public Sub CategoryNames_RoundTripSkippingCommentsAndDroppingPastForty()
-        File.WriteAllLines(Path.Combine(libDir, "ezuserlibcat.txt"), {"# names", ""}.Concat(Enumerable.Range(1, 45).Select(Function(i) "C" & i)))
+        File.WriteAllLines(Path.Combine(libDir, "ezuserlibcat.txt"), {"# names", ""}.Concat(Enumerable.Range(2, 45).Select(Function(i) "C" & i)))
         NewDrawing()
         Dim buttons As New List(Of String)
         Answer("EzUserLib",
                Sub(f)
+                   Click(f, "Button3")
                    Ctl(Of TextBox)(f, "TextBox1").Text = "Doors"
                    Click(f, "Button44")
                End Sub,
                Sub(f)
-                   buttons.AddRange({Ctl(Of Button)(f, "Button1").Text, Ctl(Of Button)(f, "Button2").Text, Ctl(Of Button)(f, "Button40").Text})
+                   buttons.AddRange({Ctl(Of Button)(f, "Button1").Text, Ctl(Of Button)(f, "Button2").Text, Ctl(Of Button)(f, "Button3").Text, Ctl(Of Button)(f, "Button40").Text})
                    f.Close()
                End Sub)
         EzUserLib_Main()
 
-        Assert.Equal({"Doors", "C2", "C40"}, buttons)
+        Assert.Equal({"", "C2", "Doors", "C40"}, buttons)
         Dim lines = File.ReadAllLines(Path.Combine(libDir, "ezuserlibcat.txt"))
         Assert.Equal(40, lines.Length)
-        Assert.Equal("Doors", lines(0))
+        Assert.Equal({"", "C2", "Doors"}, lines.Take(3))
         Assert.Equal("C40", lines(39))
     End Sub
 End Class
