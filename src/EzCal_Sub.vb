@@ -843,12 +843,9 @@ Module EzCal_Sub
                     If ss1.ObjectName = "AcDbText" Or ss1.ObjectName = "AcDbMText" Then
                         ss1.TextString = sTemp1
                     Else
-                        ' Measurement is read-only, so a dimension without an override gets one.
-                        If ss1.TextOverride <> "" Then
-                            ss1.TextOverride = sTemp1
-                        Else
-                            ss1.TextOverride = sTemp1
-                        End If
+                        ' Measurement is read-only, so a dimension gets the line as its override,
+                        ' whether it had one or not.
+                        ss1.TextOverride = sTemp1
                     End If
                 End If
             Next
