@@ -506,7 +506,7 @@ Partial Class EzUserLib
         Me.Button39.Location = New System.Drawing.Point(771, 100)
         Me.Button39.Name = "Button39"
         Me.Button39.Size = New System.Drawing.Size(90, 26)
-        Me.Button39.TabIndex = iImage_Top_1Row
+        Me.Button39.TabIndex = 38
         Me.Button39.Text = "Button39"
         Me.Button39.UseVisualStyleBackColor = True
         '
@@ -826,7 +826,7 @@ Partial Class EzUserLib
         Me.PictureBox31.Name = "PictureBox31"
         Me.PictureBox31.Size = New System.Drawing.Size(90, 66)
         Me.PictureBox31.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
-        Me.PictureBox31.TabIndex = iImage_Top_2Row
+        Me.PictureBox31.TabIndex = 70
         Me.PictureBox31.TabStop = False
         '
         'PictureBox32
@@ -846,7 +846,7 @@ Partial Class EzUserLib
         Me.PictureBox33.Name = "PictureBox33"
         Me.PictureBox33.Size = New System.Drawing.Size(90, 66)
         Me.PictureBox33.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
-        Me.PictureBox33.TabIndex = iImage_Hight
+        Me.PictureBox33.TabIndex = 72
         Me.PictureBox33.TabStop = False
         '
         'PictureBox34
