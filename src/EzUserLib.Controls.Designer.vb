@@ -41,6 +41,10 @@ Partial Class EzUserLib
     Friend WithEvents Button38 As System.Windows.Forms.Button
     Friend WithEvents Button39 As System.Windows.Forms.Button
     Friend WithEvents Button40 As System.Windows.Forms.Button
+    ''' <summary>
+    ''' PictureBox1 to PictureBox50 are the thumbnail slots of one page; slot n holds block (page -
+    ''' 1) * 50 + n of the current category.
+    ''' </summary>
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
@@ -88,4 +92,22 @@ Partial Class EzUserLib
     Friend WithEvents PictureBox45 As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox46 As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox47 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox48 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox49 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox50 As System.Windows.Forms.PictureBox
+    Friend WithEvents Button41 As System.Windows.Forms.Button
+    Friend WithEvents Button42 As System.Windows.Forms.Button
+    Friend WithEvents Button43 As System.Windows.Forms.Button
+    Friend WithEvents Button44 As System.Windows.Forms.Button
+    Friend WithEvents Button45 As System.Windows.Forms.Button
+    Friend WithEvents Button46 As System.Windows.Forms.Button
+    Friend WithEvents Button47 As System.Windows.Forms.Button
+    ''' <summary>
+    ''' TextBox1 shows the current category name and is refilled by DispButtonColor, TextBox2 shows
+    ''' the insert scale, and ComboBox1 holds the insert layer.
+    ''' </summary>
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
 End Class
