@@ -192,8 +192,6 @@ Public Class EzPstairT_SFT
         EzPstair_Sub.bEzPstair_HrOnOff = CheckBox2.Checked
         EzPstair_Sub.bEzPstair_SlideOnOff = CheckBox3.Checked
         EzPstair_Sub.bEzPstair_IsSFT = CheckBox4.Checked
-
-        EzPstair_Sub.bEzPstair_IsSFT = CheckBox4.Checked
     End Sub
 
     Private Sub CheckBox4_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox4.CheckedChanged

@@ -34,7 +34,6 @@ Partial Public Class EzUserLib
             ' A failed read is signalled by Nothing, which the TypeName check below catches. In
             ' that case the slots stay blank.
             oResult = bgEzFile_ReadFile(sCatFN)
-            'Here is the code.
             If TypeName(oResult) = "Nothing" Then
             Else
                 ' Option Strict Off lets the Object result be converted to a String array at run
@@ -79,7 +78,6 @@ Partial Public Class EzUserLib
         sCatFN = sgEzDataBasePath & "\ezuserlibcat.txt"
         If bgEzFile_FileExist(sCatFN) = True Then
             oResult = bgEzFile_ReadFile(sCatFN)
-            'Here is the code.
             If TypeName(oResult) = "Nothing" Then
             Else
                 sLines = oResult
@@ -97,7 +95,6 @@ Partial Public Class EzUserLib
                         ' point.
                         Select Case iCount
                             Case 1
-                                sgEzUserLibCatName(1) = sLine
                                 Button1.Text = sLine
                             Case 2
                                 Button2.Text = sLine
