@@ -53,7 +53,7 @@ Module EzDrawObj
     Sub gEz_NewLine(P1 As Object, P2 As Object, iColor As Integer, sLt As String, sLa As String)
 
         ' Points whose distance is below 1e-10 draw nothing.
-        If dgEz_2PDis(P1, P2) < 0.0000000001 Then Exit Sub
+        If dgEz_2PDis(P1, P2) < dgEz_Zero Then Exit Sub
         ' Only Double() points reach AddLine. Any other type returns silently without drawing.
         If TypeName(P1) = "Double()" And TypeName(P2) = "Double()" Then
             Dim L As Autodesk.AutoCAD.Interop.Common.AcadLine
@@ -90,7 +90,7 @@ Module EzDrawObj
 
     Sub gEz_NewLine_old(P1 As Object, P2 As Object, iColor As Integer, sLt As String, sLa As String)
 
-        If dgEz_2PDis(P1, P2) < 0.0000000001 Then Exit Sub
+        If dgEz_2PDis(P1, P2) < dgEz_Zero Then Exit Sub
         If TypeName(P1) = "Double()" And TypeName(P2) = "Double()" Then
             Dim L As Autodesk.AutoCAD.Interop.Common.AcadLine
             If Core.Application.GetSystemVariable("tilemode") = 1 Then

@@ -111,8 +111,8 @@ EzIni_Start_FindIniFile_NextLine1:
                 ' Clamped to 0..40 to fit layer slots 1 to 40. For example "55" gives 40, "-3"
                 ' gives 0 and "12.7" rounds to 13.
                 If Val(S2) > 0 Then
-                    If Val(S2) > 40 Then
-                        igEzUserLibTotCatNum = 40
+                    If Val(S2) > igEzUserLibMaxCatNum Then
+                        igEzUserLibTotCatNum = igEzUserLibMaxCatNum
                     Else
                         igEzUserLibTotCatNum = CInt(Val(S2))
                     End If

@@ -26,7 +26,7 @@ Partial Public Class EzUserLib
 
         ' Every slot is blanked first, so a missing file, a failed read or a file with fewer than
         ' 40 names leaves no name from an earlier load in the higher slots. Index 0 is never used.
-        For i = 1 To 40
+        For i = 1 To igEzUserLibMaxCatNum
             sgEzUserLibCatName(i) = ""
         Next i
         sCatFN = sgEzDataBasePath & "\ezuserlibcat.txt"

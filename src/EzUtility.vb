@@ -46,8 +46,8 @@ Module EzUtility
         ' Dg3 is never assigned here, so it stays 0 and the result is the planar distance. For
         ' example, (0,0) to (3,4) gives 5.
         dgEz_2PDis = Math.Sqrt(((Math.Sqrt(dg1 ^ 2 + Dg2 ^ 2)) ^ 2) + Dg3 ^ 2)
-        ' Results below 1e-10, the same tolerance as dgEz_Zero, are snapped to exactly 0.
-        If dgEz_2PDis < 0.0000000001 Then dgEz_2PDis = 0
+        ' Results below dgEz_Zero (1e-10) are snapped to exactly 0.
+        If dgEz_2PDis < dgEz_Zero Then dgEz_2PDis = 0
     End Function
     Public Function dgEz_2PDis_3D(ByVal Ps, ByVal Pe) As Double
         Dim dg1 As Double, Dg2 As Double, Dg3 As Double
@@ -56,7 +56,7 @@ Module EzUtility
         Dg3 = Ps(2) - Pe(2)
         ' For example, (0,0,0) to (2,3,6) gives 7.
         dgEz_2PDis_3D = Math.Sqrt(((Math.Sqrt(dg1 ^ 2 + Dg2 ^ 2)) ^ 2) + Dg3 ^ 2) '求三维的点到点的实际距离
-        If dgEz_2PDis_3D < 0.0000000001 Then dgEz_2PDis_3D = 0
+        If dgEz_2PDis_3D < dgEz_Zero Then dgEz_2PDis_3D = 0
     End Function
     ''' <summary>
     ''' Returns one of four things: the picked point, the typed keyword, "ENTER" or "ESC". When
