@@ -33,7 +33,7 @@ Module EzFileDir
         Dim sN As String = ""
         For i = il To 1 Step -1
             ic = Asc(Mid(sFname, i, 1))
-            If Asc(Mid(sFname, i, 1)) = 92 Or Asc(Mid(sFname, i, 1)) = 47 Then
+            If ic = 92 Or ic = 47 Then
                 sN = sFname
                 ' Setting i to 1 ends the loop after this pass.
                 i = 1

@@ -22,7 +22,7 @@ Module EzLandCoordtrans_Sub
     'console application.
     Public Sub EzLandCoordtrans_Main()
         ' Takes the in-process handle of the AutoCAD instance that loaded the plug-in.
-        AcadApp = CType(Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication, Autodesk.AutoCAD.Interop.AcadApplication)
+        AcadApp = Autodesk.AutoCAD.ApplicationServices.Application.AcadApplication
         Thisdrawing = AcadApp.ActiveDocument
 
         Dim ret As DialogResult

@@ -746,9 +746,8 @@ Partial Public Class EzUserLib
     ''' is hidden, not disposed, when it closes, so Dispose is called here to release it.
     ''' </summary>
     Private Sub IncPicture()
-        Dim rc As System.Windows.Forms.DialogResult
         Dim MyEzUserLibIncPic As EzUserLibIncPic = New EzUserLibIncPic
-        rc = MyEzUserLibIncPic.ShowDialog()
+        MyEzUserLibIncPic.ShowDialog()
         MyEzUserLibIncPic.Dispose()
     End Sub
 
