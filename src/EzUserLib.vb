@@ -11,7 +11,7 @@ Partial Public Class EzUserLib
   ''' <summary>
   ''' Upper bound 40 gives 41 entries, indices 0 through 40.
   ''' </summary>
-  Dim sCatStr(40) As String
+  Dim sCatStr(igEzUserLibMaxCatNum) As String
   Dim LPictureColor As System.Drawing.Color = System.Drawing.Color.LightGray
   Dim LPictureColor_Black As System.Drawing.Color = System.Drawing.Color.Gray
   Dim LButtonColor_Normal As System.Drawing.Color = System.Drawing.Color.LightGray
