@@ -10,8 +10,6 @@ Partial Public Class EzUserLib
 
 
     Const iImage_Top_1Row As Integer = 38
-    Const iImage_Top_2Row As Integer = 70
-    Const iImage_Hight As Integer = 72
 
 
 #End Region
